@@ -95,9 +95,6 @@ Public Class topinweb
         liste.Items.Add(web.Document.Links(195).InnerText)
         liste.Items.Add(web.Document.Links(199).InnerText)
         liste.Items.Add(web.Document.Links(203).InnerText)
-        ' The count is taken before the "Top 100" trimming, so it can show two more than the list
-        ' finally holds.
-        Label4.Text = "Toplam Sonuç: " & liste.Items.Count
         ' Setting SelectedIndex raises SelectedIndexChanged, which clicks the link mapped to "Top
         ' 100". The last two entries are then dropped.
         For i As Integer = 0 To liste.Items.Count - 1
@@ -108,6 +105,8 @@ Public Class topinweb
                 Exit For
             End If
         Next
+        ' The count is taken after the "Top 100" trimming, so it equals what the list holds.
+        Label4.Text = "Toplam Sonuç: " & liste.Items.Count
         ' Turns Timer1 off after a single read, so each search or page step fills the list once.
         Timer1.Enabled = False
     End Sub
@@ -166,124 +165,124 @@ Public Class topinweb
             web.Document.Links(37).InvokeMember("click")
         End If
         If liste.SelectedIndex = "10" Then
-            web.Document.Links(46).InvokeMember("click")
+            web.Document.Links(41).InvokeMember("click")
         End If
         If liste.SelectedIndex = "11" Then
-            web.Document.Links(50).InvokeMember("click")
+            web.Document.Links(46).InvokeMember("click")
         End If
         If liste.SelectedIndex = "12" Then
-            web.Document.Links(54).InvokeMember("click")
+            web.Document.Links(50).InvokeMember("click")
         End If
         If liste.SelectedIndex = "13" Then
-            web.Document.Links(58).InvokeMember("click")
+            web.Document.Links(54).InvokeMember("click")
         End If
         If liste.SelectedIndex = "14" Then
-            web.Document.Links(62).InvokeMember("click")
+            web.Document.Links(58).InvokeMember("click")
         End If
         If liste.SelectedIndex = "15" Then
-            web.Document.Links(66).InvokeMember("click")
+            web.Document.Links(62).InvokeMember("click")
         End If
         If liste.SelectedIndex = "16" Then
-            web.Document.Links(70).InvokeMember("click")
+            web.Document.Links(66).InvokeMember("click")
         End If
         If liste.SelectedIndex = "17" Then
-            web.Document.Links(74).InvokeMember("click")
+            web.Document.Links(70).InvokeMember("click")
         End If
         If liste.SelectedIndex = "18" Then
-            web.Document.Links(78).InvokeMember("click")
+            web.Document.Links(74).InvokeMember("click")
         End If
         If liste.SelectedIndex = "19" Then
-            web.Document.Links(83).InvokeMember("click")
+            web.Document.Links(78).InvokeMember("click")
         End If
         If liste.SelectedIndex = "20" Then
-            web.Document.Links(91).InvokeMember("click")
+            web.Document.Links(83).InvokeMember("click")
         End If
         If liste.SelectedIndex = "21" Then
-            web.Document.Links(95).InvokeMember("click")
+            web.Document.Links(91).InvokeMember("click")
         End If
         If liste.SelectedIndex = "22" Then
-            web.Document.Links(99).InvokeMember("click")
+            web.Document.Links(95).InvokeMember("click")
         End If
         If liste.SelectedIndex = "23" Then
-            web.Document.Links(103).InvokeMember("click")
+            web.Document.Links(99).InvokeMember("click")
         End If
         If liste.SelectedIndex = "24" Then
-            web.Document.Links(107).InvokeMember("click")
+            web.Document.Links(103).InvokeMember("click")
         End If
         If liste.SelectedIndex = "25" Then
-            web.Document.Links(111).InvokeMember("click")
+            web.Document.Links(107).InvokeMember("click")
         End If
         If liste.SelectedIndex = "26" Then
-            web.Document.Links(113).InvokeMember("click")
+            web.Document.Links(111).InvokeMember("click")
         End If
         If liste.SelectedIndex = "27" Then
-            web.Document.Links(117).InvokeMember("click")
+            web.Document.Links(115).InvokeMember("click")
         End If
         If liste.SelectedIndex = "28" Then
-            web.Document.Links(123).InvokeMember("click")
+            web.Document.Links(119).InvokeMember("click")
         End If
         If liste.SelectedIndex = "29" Then
-            web.Document.Links(127).InvokeMember("click")
+            web.Document.Links(123).InvokeMember("click")
         End If
         If liste.SelectedIndex = "30" Then
-            web.Document.Links(131).InvokeMember("click")
+            web.Document.Links(127).InvokeMember("click")
         End If
         If liste.SelectedIndex = "31" Then
-            web.Document.Links(135).InvokeMember("click")
+            web.Document.Links(131).InvokeMember("click")
         End If
         If liste.SelectedIndex = "32" Then
-            web.Document.Links(139).InvokeMember("click")
+            web.Document.Links(135).InvokeMember("click")
         End If
         If liste.SelectedIndex = "33" Then
-            web.Document.Links(143).InvokeMember("click")
+            web.Document.Links(139).InvokeMember("click")
         End If
         If liste.SelectedIndex = "34" Then
-            web.Document.Links(147).InvokeMember("click")
+            web.Document.Links(143).InvokeMember("click")
         End If
         If liste.SelectedIndex = "35" Then
-            web.Document.Links(151).InvokeMember("click")
+            web.Document.Links(147).InvokeMember("click")
         End If
         If liste.SelectedIndex = "36" Then
-            web.Document.Links(155).InvokeMember("click")
+            web.Document.Links(151).InvokeMember("click")
         End If
         If liste.SelectedIndex = "37" Then
-            web.Document.Links(159).InvokeMember("click")
+            web.Document.Links(155).InvokeMember("click")
         End If
         If liste.SelectedIndex = "38" Then
-            web.Document.Links(163).InvokeMember("click")
+            web.Document.Links(159).InvokeMember("click")
         End If
         If liste.SelectedIndex = "39" Then
-            web.Document.Links(167).InvokeMember("click")
+            web.Document.Links(163).InvokeMember("click")
         End If
         If liste.SelectedIndex = "40" Then
-            web.Document.Links(171).InvokeMember("click")
+            web.Document.Links(167).InvokeMember("click")
         End If
         If liste.SelectedIndex = "41" Then
-            web.Document.Links(175).InvokeMember("click")
+            web.Document.Links(171).InvokeMember("click")
         End If
         If liste.SelectedIndex = "42" Then
-            web.Document.Links(179).InvokeMember("click")
+            web.Document.Links(175).InvokeMember("click")
         End If
         If liste.SelectedIndex = "43" Then
-            web.Document.Links(183).InvokeMember("click")
+            web.Document.Links(179).InvokeMember("click")
         End If
         If liste.SelectedIndex = "44" Then
-            web.Document.Links(187).InvokeMember("click")
+            web.Document.Links(183).InvokeMember("click")
         End If
         If liste.SelectedIndex = "45" Then
-            web.Document.Links(191).InvokeMember("click")
+            web.Document.Links(187).InvokeMember("click")
         End If
         If liste.SelectedIndex = "46" Then
-            web.Document.Links(195).InvokeMember("click")
+            web.Document.Links(191).InvokeMember("click")
         End If
         If liste.SelectedIndex = "47" Then
-            web.Document.Links(199).InvokeMember("click")
+            web.Document.Links(195).InvokeMember("click")
         End If
         If liste.SelectedIndex = "48" Then
-            web.Document.Links(203).InvokeMember("click")
+            web.Document.Links(199).InvokeMember("click")
         End If
         If liste.SelectedIndex = "49" Then
-            web.Document.Links(207).InvokeMember("click")
+            web.Document.Links(203).InvokeMember("click")
         End If
 
     End Sub

@@ -1,0 +1,5 @@
+Public Class hakkında
+    Private Sub hakkında_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Label1.Text = My.Application.Info.Title & " " & My.Application.Info.Version.ToString()
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+Public Class test
+End Class
