@@ -102,8 +102,15 @@ Public Class Engine
         control = Control.FromHandle(handle)
         AddHandler control.Paint, AddressOf Draw
         AddHandler control.MouseClick, AddressOf Pick
+        AddHandler CType(control, Windows.Forms.WebBrowser).DocumentCompleted, AddressOf Completed
         Return True
     End Function
+
+    ' Mono's DocumentTitle answers "" until the control's Document is asked for after a load, so
+    ' the engine asks before the program's own DocumentCompleted handlers run.
+    Private Sub Completed(ByVal sender As Object, ByVal e As WebBrowserDocumentCompletedEventArgs)
+        Dim document As Object = CType(control, Windows.Forms.WebBrowser).Document
+    End Sub
 
     Public Sub Go(ByVal url As String) Implements INavigation.Go
         Open(url, Nothing)
@@ -114,16 +121,17 @@ Public Class Engine
     End Sub
 
     Public Sub Reload() Implements INavigation.Reload
-        Open(current.Address, Nothing)
+        Open(Nothing, Nothing)
     End Sub
 
     Public Sub Reload(ByVal options As ReloadOption) Implements INavigation.Reload
-        Open(current.Address, Nothing)
+        Open(Nothing, Nothing)
     End Sub
 
-    ' Loads after the caller returns, as a browser does; body is the form data of a POST.
+    ' Loads after the caller returns, as a browser does; body is the form data of a POST. Without a
+    ' url it reloads the page shown when the load runs (Mono reloads on every change of Enabled).
     Friend Sub Open(ByVal url As String, ByVal body As String)
-        control.BeginInvoke(New MethodInvoker(Sub() Fetch(url, body)))
+        control.BeginInvoke(New MethodInvoker(Sub() Fetch(If(url, current.Address), body)))
     End Sub
 
     Private Sub Fetch(ByVal url As String, ByVal body As String)
