@@ -3,11 +3,6 @@
 ' over HTTP through the system proxy, parses them with HtmlAgilityPack, draws the page's title and
 ' its links one a line, follows clicks on links and submits forms. Responses that are not HTML are
 ' saved under the user's Downloads folder. Members that the program never reaches do nothing.
-' Stand-in for the web engine that Mono's WebBrowser control loads from the assembly "mono-webkit"
-' when MONO_BROWSER_ENGINE=webkit (Mono on Debian has none). It renders no HTML: it fetches pages
-' over HTTP through the system proxy, parses them with HtmlAgilityPack, draws the page's title and
-' its links one a line, follows clicks on links and submits forms. Responses that are not HTML are
-' saved under the user's Downloads folder. Members that the program never reaches do nothing.
 
 ' The class that Mono creates and casts to IWebBrowser. Visual Basic cannot declare that
 ' interface's CreateNewWindow event (its delegate returns a value), so the class is created as a
