@@ -236,7 +236,7 @@ Public Class Element
     End Sub
 
     Public Function HasAttribute(ByVal name As String) As Boolean Implements IElement.HasAttribute
-        Return Node.Attributes(name) IsNot Nothing
+        Return False
     End Function
 
     Public Function GetElementsByTagName(ByVal id As String) As IElementCollection Implements IElement.GetElementsByTagName
