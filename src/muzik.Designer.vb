@@ -208,7 +208,6 @@ Partial Class muzik
         '
         'Timer5
         '
-        Me.Timer5.Enabled = True
         Me.Timer5.Interval = 4000
         '
         'logo

@@ -2,7 +2,7 @@ Public Class muzik
     Dim arandi As Boolean = False
     Dim linkDegisti As Boolean = False
     Private Sub muzik_ara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles muzik_ara.Click
-            WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & şarkı.Text)
+            WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & Uri.EscapeDataString(şarkı.Text))
             arandi = True
             şarkı.Items.Add(şarkı.Text)
             logo.Visible = False
@@ -42,10 +42,14 @@ Public Class muzik
                     ' which hides the control.
                     bilgi.Top = "100"
                     bar.Top = "130"
+                    hata.Top = "800"
+                    ' The converter's form is loaded again: after a conversion the hidden page shows
+                    ' its result instead.
+                    sayfa.Navigate("http://www.youtube-mp3.org/tr")
                     Timer1.Enabled = True
 
                 ' Reloads the results list, and arandi makes its links get rewritten again.
-                WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & şarkı.Text)
+                WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & Uri.EscapeDataString(şarkı.Text))
                 arandi = True
                 End If
             End If
@@ -58,6 +62,9 @@ Public Class muzik
         ' Fills the converter's field and submits it, then Timer2 waits 5 seconds for the result.
         sayfa.Document.GetElementById("youtube-url").SetAttribute("value", TextBox1.Text)
         sayfa.Document.GetElementById("submit").InvokeMember("click")
+        ' Without the converter's form nothing was submitted: the window is reset as Button1 does and
+        ' the error shown, instead of reading the links of that page.
+        If Err.Number <> 0 Then Timer3.Enabled = False : Button1_Click(sender, e) : hata.Top = "110" : Timer1.Enabled = False : Exit Sub
         Timer2.Enabled = True
         Timer1.Enabled = False
     End Sub
@@ -103,8 +110,9 @@ Public Class muzik
 
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         On Error Resume Next
-        ' Link 0 is skipped. A missing index raises an error that is skipped, so that box keeps
-        ' its earlier text.
+        ' Link 0 is skipped. The boxes are emptied first: a missing index raises an error that is
+        ' skipped, so that box stays empty instead of keeping a link of an earlier page.
+        TextBox5.Text = "" : TextBox6.Text = "" : TextBox7.Text = "" : TextBox8.Text = "" : TextBox9.Text = "" : TextBox10.Text = "" : TextBox11.Text = ""
         TextBox5.Text = sayfa.Document.Links(1).GetAttribute("href")
         TextBox6.Text = sayfa.Document.Links(2).GetAttribute("href")
         TextBox7.Text = sayfa.Document.Links(3).GetAttribute("href")
@@ -114,7 +122,6 @@ Public Class muzik
         TextBox11.Text = sayfa.Document.Links(7).GetAttribute("href")
         On Error Resume Next
         Timer4.Enabled = False
-        ' Timer5 is enabled from the designer, so it also runs once 4 seconds after start.
         Timer5.Enabled = True
     End Sub
 
@@ -140,7 +147,6 @@ Public Class muzik
         ElseIf TextBox10.Text.Length > 75 Then : sayfa.Document.Links(6).InvokeMember("click")
         ElseIf TextBox11.Text.Length > 75 Then : sayfa.Document.Links(7).InvokeMember("click")
         Else : hata.Top = "110" : End If
-        hata.Top = "800"
         WebBrowser1.Visible = True
         Timer5.Enabled = False
     End Sub
@@ -158,7 +164,7 @@ Public Class muzik
     Private Sub şarkı_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles şarkı.KeyDown
         On Error Resume Next
         ' Enter does the same as the search button.
-        If e.KeyCode = Keys.Enter Then WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & şarkı.Text) : arandi = True : şarkı.Items.Add(şarkı.Text) : logo.Visible = False
+        If e.KeyCode = Keys.Enter Then WebBrowser1.Navigate("http://www.site.example/youtube/test/search/" & Uri.EscapeDataString(şarkı.Text)) : arandi = True : şarkı.Items.Add(şarkı.Text) : logo.Visible = False
     End Sub
 
     Private Sub muzik_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

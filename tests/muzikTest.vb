@@ -25,8 +25,7 @@ Public Class muzikTest
         pencere.muzik_ara.PerformClick()
         Assert.True(Bekle(Function() Sonuçlar().FirstOrDefault() = sonuç))
         pencere.WebBrowser1.Document.Links(0).InvokeMember("click")
-        Assert.True(Bekle(Function() pencere.TextBox1.Text <> ""))
-        Assert.Equal(130, pencere.bar.Top)
+        Assert.True(Bekle(Function() pencere.bar.Top = 130))
         Assert.True(Bekle(Function() pencere.bar.Value > 15))
         Assert.True(Bekle(Function() Not (pencere.Timer1.Enabled Or pencere.Timer2.Enabled Or pencere.Timer4.Enabled Or pencere.Timer5.Enabled)))
         Assert.True(pencere.WebBrowser1.Visible)
@@ -56,7 +55,14 @@ Public Class muzikTest
         İlkSonucuSeç("barış", "Barış Manço - Gülpembe")
         Assert.Equal("http://www.youtube.com/watch?v=v0000000020", pencere.TextBox1.Text)
         Assert.Contains(Bağlantılar(), Function(bağlantı) bağlantı.Length > 75)
+        Assert.True(Bekle(Function() File.Exists(yol)))
         Assert.Equal(&HFF, File.ReadAllBytes(yol)(0))
+        Assert.Equal(800, pencere.hata.Top)
+        ' The next video picked is converted in its turn, not the one before it again.
+        Dim ikinci As String = İndirilen("Duman - Bu Aksam.mp3")
+        İlkSonucuSeç("duman", "Duman - Bu Akşam")
+        Assert.True(Bekle(Function() File.Exists(ikinci)))
+        Assert.Equal(&HFF, File.ReadAllBytes(ikinci)(0))
     End Sub
 
     <Fact>
@@ -65,6 +71,7 @@ Public Class muzikTest
         İlkSonucuSeç("megamix", "Tarkan - Megamix (Bir Saat)")
         Assert.DoesNotContain(Bağlantılar(), Function(bağlantı) bağlantı.Length > 75)
         Assert.False(File.Exists(yol))
+        Assert.Equal(110, pencere.hata.Top)
     End Sub
 
     <Fact>
