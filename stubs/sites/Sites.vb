@@ -68,7 +68,7 @@ Module Sites
 
     ' Folds Turkish letters to ASCII as topinweb.vb's Button1_Click does.
     Private Function Fold(ByVal text As String) As String
-        For Each pair As String In {"şs", "ŞS", "ğg", "Ğg", "öo", "ÖO", "üu", "ÜU", "çc", "ÇC", "ıi", "İI"}
+        For Each pair As String In {"şs", "ŞS", "ğg", "ĞG", "öo", "ÖO", "üu", "ÜU", "çc", "ÇC", "ıi", "İI"}
             text = text.Replace(pair(0), pair(1))
         Next
         Return text
